@@ -24,7 +24,7 @@ Friend Class frmMain
 	Dim hInternet As Integer
 
 	Declare Function InternetGetConnectedState Lib "wininet" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
-	Declare Function InternetOpen Lib "wininet" Alias "InternetOpenA" (ByVal lpszAppName As String, ByVal dwAccessType As Integer, ByVal lpszProxyName As String, ByVal lpszProxyBypass As String, ByVal dwFlags As Integer) As Integer
+	Declare Function InternetOpen Lib "wininet" Alias "InternetOpenA" (ByVal lpszAppName As String, ByVal dwAccessType As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lpszProxyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpszProxyBypass As String, ByVal dwFlags As Integer) As Integer
 	Declare Function InternetCloseHandle Lib "wininet" (ByRef hInet As Integer) As Boolean
 
 	Private Sub brwWebBrowser_DocumentCompleted(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles brwWebBrowser.DocumentCompleted
