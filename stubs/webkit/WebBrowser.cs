@@ -72,6 +72,8 @@ namespace Mono.WebKit
         public bool Forward() => false;
         public void Home() { }
         public void Reload() { }
+        // Mono's control asks for a reload whenever a modal dialog disables or enables its window; loading
+        // the page again would raise its DocumentCompleted once more, so this does nothing.
         public void Reload(ReloadOption option) { }
         public void Stop() { }
         public void Go(int index) { }
