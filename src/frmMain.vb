@@ -25,7 +25,7 @@ Friend Class frmMain
 
 	Declare Function InternetGetConnectedState Lib "wininet" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
 	Declare Function InternetOpen Lib "wininet" Alias "InternetOpenA" (ByVal lpszAppName As String, ByVal dwAccessType As Integer, <MarshalAs(UnmanagedType.LPStr)> ByVal lpszProxyName As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpszProxyBypass As String, ByVal dwFlags As Integer) As Integer
-	Declare Function InternetCloseHandle Lib "wininet" (ByRef hInet As Integer) As Boolean
+	Declare Function InternetCloseHandle Lib "wininet" (ByVal hInet As Integer) As Boolean
 
 	Private Sub brwWebBrowser_DocumentCompleted(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles brwWebBrowser.DocumentCompleted
 		Dim DocName As String
@@ -149,12 +149,12 @@ Friend Class frmMain
 	End Sub
 
     Private Sub frmMain_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-
+        InternetCloseHandle(hInternet)
     End Sub
 
     Private Sub timTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles timTimer.Tick
         Dim lFlags
-        Dim Navigating
+        Dim Navigating = brwWebBrowser.ReadyState = System.Windows.Forms.WebBrowserReadyState.Loading
 
         If Bada = "ano" Then
             If Navigating Then

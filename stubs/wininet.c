@@ -1,5 +1,5 @@
-/* Stand-in for Windows' wininet.dll, which is not to be had here: only the two functions that frmMain
-   calls. InternetGetConnectedState reads this machine's routing table for real. */
+/* Stand-in for Windows' wininet.dll, which is not to be had here: only the functions that frmMain calls.
+   InternetGetConnectedState reads this machine's routing table for real. */
 #include <stdio.h>
 
 #define INTERNET_CONNECTION_LAN 0x2
@@ -8,6 +8,11 @@ int InternetOpenA(const char *agent, int access, const char *proxy, const char *
 {
     static int handles;
     return ++handles;
+}
+
+int InternetCloseHandle(int handle)
+{
+    return handle != 0;
 }
 
 /* On line when the kernel's routing table holds a default route that is up. */
