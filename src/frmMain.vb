@@ -37,7 +37,7 @@ Friend Class frmMain
         If brwWebBrowser.DocumentTitle = "Administrační část" And cususer <> "" Then
             y = WritePrivateProfileString("User", "Id", cususer, My.Application.Info.DirectoryPath + "/ek.ini")
             x = WritePrivateProfileString("User", "Password", cuspass, My.Application.Info.DirectoryPath + "/ek.ini")
-            brwWebBrowser.Visible() = True
+            brwWebBrowser.Visible = True
         End If
 
         Label9.Text = brwWebBrowser.DocumentTitle
@@ -118,8 +118,8 @@ Friend Class frmMain
             End If
             Label2.Text = sConn
             timTimer.Enabled = True
-            brwWebBrowser.Width() = VB6.ToPixelsUserHeight(ClientRectangle.Width, 531, 531)
-            brwWebBrowser.Height() = VB6.ToPixelsUserHeight(ClientRectangle.Height - 50, 531, 531)
+            brwWebBrowser.Width = VB6.ToPixelsUserHeight(ClientRectangle.Width, 531, 531)
+            brwWebBrowser.Height = VB6.ToPixelsUserHeight(ClientRectangle.Height - 50, 531, 531)
 
             brwWebBrowser.Navigate(New System.Uri(StartingAddress))
         End If
@@ -128,23 +128,23 @@ Friend Class frmMain
 
 	Private Sub frmMain_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         If Me.ClientRectangle.Height > 20 Then
-            brwWebBrowser.Width() = VB6.ToPixelsUserHeight(ClientRectangle.Width, 531, 531)
-            brwWebBrowser.Height() = VB6.ToPixelsUserHeight(ClientRectangle.Height - 50, 531, 531)
-            Label1.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label2.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label3.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label4.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label5.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            brwWebBrowser.Width = VB6.ToPixelsUserHeight(ClientRectangle.Width, 531, 531)
+            brwWebBrowser.Height = VB6.ToPixelsUserHeight(ClientRectangle.Height - 50, 531, 531)
+            Label1.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label2.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label3.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label4.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label5.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
 
-            Label9.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label7.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
-            Label8.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label9.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label7.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
+            Label8.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 19, 0, 531, 531)
 
 
-            Label7.Left() = Me.Width - 120
-            Image2.Left() = Me.Width - 133
-            Image1.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 17, 0, 531, 531)
-            Image2.Top() = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 17, 0, 531, 531)
+            Label7.Left = Me.Width - 120
+            Image2.Left = Me.Width - 133
+            Image1.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 17, 0, 531, 531)
+            Image2.Top = VB6.ToPixelsUserY(Me.ClientRectangle.Height - 17, 0, 531, 531)
         End If
 	End Sub
 
