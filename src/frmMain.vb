@@ -28,11 +28,8 @@ Friend Class frmMain
 	Declare Function InternetCloseHandle Lib "wininet" (ByVal hInet As Integer) As Boolean
 
 	Private Sub brwWebBrowser_DocumentCompleted(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles brwWebBrowser.DocumentCompleted
-		Dim DocName As String
 		Dim x As Integer
         Dim y As Integer
-
-		DocName = eventArgs.Url.ToString
 
         If brwWebBrowser.DocumentTitle = "Administrační část" And cususer <> "" Then
             y = WritePrivateProfileString("User", "Id", cususer, My.Application.Info.DirectoryPath + "/ek.ini")
